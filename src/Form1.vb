@@ -1,0 +1,385 @@
+Imports System.Threading
+Imports System.IO
+Imports System.Runtime.InteropServices
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextBoxKeyword As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents TabControl2 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents CheckedListBox1 As System.Windows.Forms.CheckedListBox
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox5 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox6 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox7 As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ListBoxFilesFound As System.Windows.Forms.ListBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents ButtonNextFile As System.Windows.Forms.Button
+    Friend WithEvents ButtonPrevFile As System.Windows.Forms.Button
+    Friend WithEvents TextBoxFileContent As System.Windows.Forms.RichTextBox
+    Friend WithEvents ButtonPrevInst As System.Windows.Forms.Button
+    Friend WithEvents ButtonNextInst As System.Windows.Forms.Button
+    Friend WithEvents ButtonOpenFolder As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+
+    Public Language As String
+    Public IsArchive As ArrayList
+    Private KeyWordPositionInFile As ListBox
+    Private KeyWord As String
+    Private AvailableDirs As ListBox
+    Private FileExtension As String
+    Private CustomEditorPath As String
+    Private SearchThread As System.Threading.Thread
+
+    Private Declare Auto Function WritePrivateProfileString Lib "kernel32" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        IsArchive.Clear()
+        ' The tab control stays disabled while a search runs; every early Exit Sub below must
+        ' re-enable it, and SearchEnded re-enables it at the end.
+        TabControl2.Enabled = False
+        ' An empty keyword is detected by the grey hint colour, not by the text, so a typed
+        ' keyword is accepted even if it matches the hint wording.
+        If TextBoxKeyword.ForeColor = Drawing.Color.FromKnownColor(KnownColor.GrayText) Then
+            ' Only "it" and "en" produce a message here and throughout; any other Language value
+            ' still exits, but without telling the user.
+            If Language = "it" Then
+                MsgBox("Non hai impostato una parola chiave da cercare", MsgBoxStyle.Critical, Application.ProductName & " " & Application.ProductVersion)
+            End If
+            If Language = "en" Then
+                MsgBox("You have not set a keyword to seek", MsgBoxStyle.Critical, Application.ProductName & " " & Application.ProductVersion)
+            End If
+            TabControl2.Enabled = True
+            Exit Sub
+        Else
+            KeyWord = TextBoxKeyword.Text
+        End If
+        If TextBox2.Text = "" Then
+            If Language = "it" Then
+                MsgBox("Non hai selezionato la cartella dove effettuare la ricerca", MsgBoxStyle.Critical, Application.ProductName & " " & Application.ProductVersion)
+            End If
+            If Language = "en" Then
+                MsgBox("You have not selected the folder where to seek in", MsgBoxStyle.Critical, Application.ProductName & " " & Application.ProductVersion)
+            End If
+            TabControl2.Enabled = True
+            Exit Sub
+        End If
+        ' Remove(0, Length - 1) keeps only the last character, so this tests for a trailing
+        ' backslash. The text cannot be empty here because of the check above. For example,
+        ' "C:\Docs\" becomes "C:\Docs".
+        If TextBox2.Text.Remove(0, TextBox2.Text.Length - 1) = "\" Then
+            TextBox2.Text = TextBox2.Text.Remove(TextBox2.Text.Length - 1, 1)
+        End If
+        If Not System.IO.Directory.Exists(TextBox2.Text) Then
+            If Language = "it" Then
+                MsgBox("La cartella selezionata non esiste", MsgBoxStyle.Critical, Application.ProductName & " " & Application.ProductVersion)
+            End If
+            If Language = "en" Then
+                MsgBox("The selected folder doesn't exist", MsgBoxStyle.Critical, Application.ProductName & " " & Application.ProductVersion)
+            End If
+            TabControl2.Enabled = True
+            Exit Sub
+        End If
+        If CheckedListBox1.CheckedItems.Count = 0 Then
+            If Language = "it" Then
+                MsgBox("Non hai selezionato nessun tipo file in cui effettuare la ricerca", MsgBoxStyle.Critical, Application.ProductName & " " & Application.ProductVersion)
+            End If
+            If Language = "en" Then
+                MsgBox("You have not selected any file type to seek in", MsgBoxStyle.Critical, Application.ProductName & " " & Application.ProductVersion)
+            End If
+            TabControl2.Enabled = True
+            Exit Sub
+        End If
+        ' The thread is created here but started only after the result lists are cleared and
+        ' DoEvents has repainted them.
+        SearchThread = New Thread(AddressOf DoSearch)
+        If Language = "it" Then
+            ToolStripStatusLabel1.Text = "Stato: Ricerca in corso..."
+        End If
+        If Language = "en" Then
+            ToolStripStatusLabel1.Text = "Status: Seeking..."
+        End If
+        ProgressBar1.Style = ProgressBarStyle.Marquee
+        ListBoxFilesFound.Items.Clear()
+        KeyWordPositionInFile.Items.Clear()
+        TextBoxFileContent.Text = ""
+        If Language = "it" Then
+            Label5.Text = "Nessuna informazione da visualizzare"
+        End If
+        If Language = "en" Then
+            Label5.Text = "No information to show"
+        End If
+        AvailableDirs.Items.Clear()
+        KeyWord = TextBoxKeyword.Text
+        Application.DoEvents()
+        SearchThread.Start()
+    End Sub
+    ''' <summary>
+    ''' Runs on SearchThread. FileExtension is a shared field and must be set before each
+    ''' SeekInSubFolders or SeekInFolders call, one extension at a time.
+    ''' </summary>
+    Private Sub DoSearch()
+        ' CheckBox1 is the subfolder option, saved as SearchOptions/SubFolder on exit.
+        If CheckBox1.Checked Then
+            Dim dirContaining As New System.IO.DirectoryInfo(TextBox2.Text)
+            Dim CompOfLB As New ListBox
+            Dim CurrentSubDir As DirectoryInfo
+            Dim SubDirs As DirectoryInfo
+            ' AvailableDirs receives the chosen folder first, then every subfolder at any depth,
+            ' and is sorted once the walk is complete.
+            AvailableDirs.Items.Add(TextBox2.Text)
+            For Each SubDirs In dirContaining.GetDirectories
+                CompOfLB.Items.Add(SubDirs.FullName)
+                AvailableDirs.Items.Add(SubDirs.FullName)
+            Next
+            ' CompOfLB works as a breadth-first queue. The head's children are appended, then the
+            ' head is removed, so the loop ends when no unvisited folder remains.
+            Do Until CompOfLB.Items.Count = 0
+                Dim CurrDirStr As String = CompOfLB.Items(0).ToString
+                CurrentSubDir = New System.IO.DirectoryInfo(CurrDirStr)
+                For Each SubDirs In CurrentSubDir.GetDirectories
+                    CompOfLB.Items.Add(SubDirs.FullName)
+                    AvailableDirs.Items.Add(SubDirs.FullName)
+                Next
+                CompOfLB.Items.RemoveAt(0)
+            Loop
+            AvailableDirs.Sorted() = True
+            Dim i As Integer
+            ' The loop runs from 1 to Count and reads index i - 1, so every checked extension is
+            ' visited exactly once.
+            For i = 1 To CheckedListBox1.CheckedItems.Count
+                FileExtension = CheckedListBox1.CheckedItems.Item(i - 1)
+                SeekInSubFolders()
+            Next
+        Else
+            Dim i As Integer
+            For i = 1 To CheckedListBox1.CheckedItems.Count
+                FileExtension = CheckedListBox1.CheckedItems.Item(i - 1)
+                SeekInFolders()
+            Next
+        End If
+        Application.DoEvents()
+        SearchEnded()
+    End Sub
+    Private Sub SearchEnded()
+        ' Called from the worker thread, so it re-enters itself on the UI thread before touching
+        ' any control.
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf SearchEnded))
+        Else
+            If Language = "it" Then
+                ToolStripStatusLabel1.Text = "Stato: Ricerca completata"
+            End If
+            If Language = "en" Then
+                ToolStripStatusLabel1.Text = "Status: Seek completed"
+            End If
+            TabControl2.Enabled = True
+            ProgressBar1.Style = ProgressBarStyle.Blocks
+            If ListBoxFilesFound.Items.Count > 0 Then
+                ' Archive warnings are shown whether or not matches were found, one message box
+                ' per entry.
+                If IsArchive.Count > 0 Then
+                    For Each item As String In IsArchive
+                        If Language = "it" Then
+                            MsgBox("Il formato file " & item & " è un archivio compresso e non può essere aperto", MsgBoxStyle.Exclamation, Application.ProductName & " " & Application.ProductVersion)
+                        End If
+                        If Language = "en" Then
+                            MsgBox("The file format " & item & " is a compressed archive and it can't be opened", MsgBoxStyle.Exclamation, Application.ProductName & " " & Application.ProductVersion)
+                        End If
+                    Next item
+                End If
+                Me.ToolStripMenuItem1.Enabled = True
+                Me.ToolStripMenuItem2.Enabled = True
+                Me.ToolStripMenuItem3.Enabled = True
+                ButtonOpenFolder.Enabled = True
+                TabControl2.SelectedTab = TabPage4
+                ' The list is sorted before index 0 is selected, so the first file shown is the
+                ' first alphabetically.
+                ListBoxFilesFound.Sorted = True
+                ListBoxFilesFound.SelectedIndex = 0
+                If Language = "it" Then
+                    Label5.Text = "Parola chiave cercata: """ & KeyWord & """ - file contenenti la parola chiave: " & ListBoxFilesFound.Items.Count
+                End If
+                If Language = "en" Then
+                    Label5.Text = "Keyword sought: """ & KeyWord & """ - files containing the keyword: " & ListBoxFilesFound.Items.Count
+                End If
+                ' File navigation is enabled only when there are at least two matches. Instance
+                ' navigation always starts disabled.
+                If ListBoxFilesFound.Items.Count > 1 Then
+                    ButtonNextFile.Enabled = True
+                    ButtonPrevFile.Enabled = True
+                    ButtonNextInst.Enabled = False
+                    ButtonPrevInst.Enabled = False
+                Else
+                    ButtonNextFile.Enabled = False
+                    ButtonPrevFile.Enabled = False
+                    ButtonNextInst.Enabled = False
+                    ButtonPrevInst.Enabled = False
+                End If
+            Else
+                Me.ToolStripMenuItem1.Enabled = False
+                Me.ToolStripMenuItem2.Enabled = False
+                Me.ToolStripMenuItem3.Enabled = False
+                ButtonOpenFolder.Enabled = False
+                ButtonNextFile.Enabled = False
+                ButtonPrevFile.Enabled = False
+                ButtonNextInst.Enabled = False
+                ButtonPrevInst.Enabled = False
+                If IsArchive.Count > 0 Then
+                    For Each item As String In IsArchive
+                        If Language = "it" Then
+                            MsgBox("Il formato file " & item & " è un archivio compresso e non può essere aperto", MsgBoxStyle.Exclamation, Application.ProductName & " " & Application.ProductVersion)
+                        End If
+                        If Language = "en" Then
+                            MsgBox("The file format " & item & " is a compressed archive and it can't be opened", MsgBoxStyle.Exclamation, Application.ProductName & " " & Application.ProductVersion)
+                        End If
+                    Next item
+                Else
+                    ' The "not found" message appears only when no archive formats were reported,
+                    ' since those warnings already explain the empty result.
+                    If Language = "it" Then
+                        MsgBox("La parola chiave non è stata trovata in nessun file esaminato", MsgBoxStyle.Information, Application.ProductName & " " & Application.ProductVersion)
+                    End If
+                    If Language = "en" Then
+                        MsgBox("The keyword has not been found in any of the inspected file", MsgBoxStyle.Information, Application.ProductName & " " & Application.ProductVersion)
+                    End If
+                End If
+            End If
+            Application.DoEvents()
+        End If
+    End Sub
+    Public Function GetFileContents(ByVal FullPath As String, Optional ByRef ErrInfo As String = "") As String
+        Dim strContents As String
+        Dim objReader As StreamReader
+        objReader = New StreamReader(FullPath)
+        strContents = objReader.ReadToEnd()
+        Return strContents
+    End Function
+    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+        ' The worker is stopped before the settings are written.
+        If SearchThread.IsAlive Then
+            SearchThread.Abort()
+        End If
+        Dim pa As String
+        ' On Windows Vista and later (major version 6+), an install under Program Files writes
+        ' settings to the common application data folder, because Program Files is normally
+        ' read-only for standard users. Otherwise settings.ini sits next to the executable.
+        If Environment.OSVersion.Version.Major >= 6 Then
+            ' This is a substring test, so any application path containing the Program Files path
+            ' counts.
+            If My.Application.Info.DirectoryPath.IndexOf(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)) > -1 Then
+                If Not System.IO.Directory.Exists(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\InFile Seeker") Then
+                    System.IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\InFile Seeker\")
+                End If
+                pa = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\InFile Seeker\settings.ini"
+            Else
+                pa = My.Application.Info.DirectoryPath & "\settings.ini"
+            End If
+        Else
+            pa = My.Application.Info.DirectoryPath & "\settings.ini"
+        End If
+        Dim s As String
+        s = "Settings"
+        ' Boolean arguments are converted to the strings "True" or "False" when passed as
+        ' lpString.
+        WritePrivateProfileString(s, "SaveXY", CheckBox7.Checked, pa)
+        s = "Settings"
+        WritePrivateProfileString(s, "SaveHW", CheckBox5.Checked, pa)
+        s = "Settings"
+        WritePrivateProfileString(s, "SaveColors", CheckBox2.Checked, pa)
+        s = "Settings"
+        WritePrivateProfileString(s, "Language", Language.ToString, pa)
+        s = "Settings"
+        WritePrivateProfileString(s, "UseAero", CheckBox6.Checked, pa)
+        s = "Settings"
+        WritePrivateProfileString(s, "CEditor", CustomEditorPath, pa)
+
+        s = "Window"
+        ' WindowState is stored as its enum number: 0 normal, 1 minimized, 2 maximized.
+        WritePrivateProfileString(s, "State", Me.WindowState, pa)
+        ' Maximized bounds are not saved. Fixed defaults are written instead (top 50, left 50, 670
+        ' high, 710 wide), giving a normal-size rectangle to restore to.
+        If Me.WindowState = FormWindowState.Maximized Then
+            s = "Window"
+            WritePrivateProfileString(s, "Top", 50, pa)
+            s = "Window"
+            WritePrivateProfileString(s, "Left", 50, pa)
+            s = "Window"
+            WritePrivateProfileString(s, "Height", 670, pa)
+            s = "Window"
+            WritePrivateProfileString(s, "Width", 710, pa)
+        Else
+            s = "Window"
+            WritePrivateProfileString(s, "Top", Me.Top, pa)
+            s = "Window"
+            WritePrivateProfileString(s, "Left", Me.Left, pa)
+            s = "Window"
+            WritePrivateProfileString(s, "Height", Me.Height, pa)
+            s = "Window"
+            WritePrivateProfileString(s, "Width", Me.Width, pa)
+        End If
+        If CheckBox3.Checked Then
+            s = "SearchOptions"
+            WritePrivateProfileString(s, "Keyword", TextBoxKeyword.Text, pa)
+        Else
+            s = "SearchOptions"
+            WritePrivateProfileString(s, "Keyword", "", pa)
+        End If
+        If CheckBox4.Checked Then
+            s = "SearchOptions"
+            WritePrivateProfileString(s, "Folder", TextBox2.Text, pa)
+        Else
+            s = "SearchOptions"
+            WritePrivateProfileString(s, "Folder", "", pa)
+        End If
+        s = "SearchOptions"
+        WritePrivateProfileString(s, "SubFolder", CheckBox1.Checked, pa)
+        ' With colour saving off, FColor and BColor are not written and any earlier values stay in
+        ' the file.
+        If CheckBox2.Checked Then
+            s = "SearchOptions"
+            ' ToArgb gives a signed 32-bit value; for example, opaque white is stored as -1.
+            WritePrivateProfileString(s, "FColor", PictureBox3.BackColor.ToArgb, pa)
+            s = "SearchOptions"
+            WritePrivateProfileString(s, "BColor", PictureBox4.BackColor.ToArgb, pa)
+        End If
+        s = "Extensions"
+        ' The count includes the first 11 entries as well as any added ones.
+        WritePrivateProfileString(s, "ExtensionsNumber", CheckedListBox1.Items.Count, pa)
+        Dim n As Integer
+        ' Indices 0 to 10 save only their check state, which assumes at least 11 items exist.
+        ' Their names are not written.
+        For n = 0 To 10
+            s = "Extensions"
+            ' GetItemCheckState is written as a number: 0 unchecked, 1 checked, 2 indeterminate.
+            WritePrivateProfileString(s, "Checked" & n, CheckedListBox1.GetItemCheckState(n), pa)
+        Next
+        If CheckedListBox1.Items.Count > 11 Then
+            ' Entries from index 11 onward save both the name and the check state.
+            For n = 11 To CheckedListBox1.Items.Count - 1
+                s = "Extensions"
+                WritePrivateProfileString(s, "Extension" & n, CheckedListBox1.Items.Item(n).ToString, pa)
+                s = "Extensions"
+                WritePrivateProfileString(s, "Checked" & n, CheckedListBox1.GetItemCheckState(n), pa)
+            Next
+        End If
+        Application.DoEvents()
+    End Sub
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        ' Uses the window handle before the base OnLoad, so this runs before any Load event
+        ' handlers.
+        Aero.HideTitleBarContents(Me.Handle)
+        MyBase.OnLoad(e)
+    End Sub
+End Class
