@@ -23,7 +23,7 @@ Partial Public Class Form1
     Friend WithEvents Label1 As System.Windows.Forms.Label
 
 #Region "GESTIONE FORM"
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The form stays hidden while settings are applied and is shown at the end, so it appears
         ' already placed and sized.
         Me.Hide()
@@ -373,7 +373,7 @@ errore:
 #End Region
 
 #Region "PROCEDURE DI RESIZE FORM"
-    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ResizeMainForm()
     End Sub
     Private Sub ResizeMainForm()

@@ -64,6 +64,8 @@ Partial Public Class Form1
         End If
     End Sub
 
+    Private Declare Auto Function SHGetFileInfo Lib "shell32.dll" (ByVal pszPath As String, ByVal dwFileAttributes As Integer, ByRef psfi As SHFILEINFO, ByVal cbFileInfo As Integer, ByVal uFlags As Integer) As IntPtr
+
     ''' <summary>
     ''' Field order and the fixed string sizes (260 and 80 characters) must match the native
     ''' SHFILEINFO layout, or the fields after a mismatch read the wrong bytes.

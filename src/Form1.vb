@@ -35,14 +35,15 @@ Partial Public Class Form1
     Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
 
     Public Language As String
-    Public IsArchive As ArrayList
-    Private KeyWordPositionInFile As ListBox
+    Public IsArchive As New ArrayList
+    Private KeyWordPositionInFile As New ListBox
     Private KeyWord As String
-    Private AvailableDirs As ListBox
+    Private AvailableDirs As New ListBox
     Private FileExtension As String
     Private CustomEditorPath As String
     Private SearchThread As System.Threading.Thread
 
+    Private Declare Auto Function GetPrivateProfileString Lib "kernel32" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As System.Text.StringBuilder, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Private Declare Auto Function WritePrivateProfileString Lib "kernel32" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         IsArchive.Clear()
@@ -215,17 +216,13 @@ Partial Public Class Form1
                     Label5.Text = "Keyword sought: """ & KeyWord & """ - files containing the keyword: " & ListBoxFilesFound.Items.Count
                 End If
                 ' File navigation is enabled only when there are at least two matches. Instance
-                ' navigation always starts disabled.
+                ' navigation was set by selecting the first file, after its instances.
                 If ListBoxFilesFound.Items.Count > 1 Then
                     ButtonNextFile.Enabled = True
                     ButtonPrevFile.Enabled = True
-                    ButtonNextInst.Enabled = False
-                    ButtonPrevInst.Enabled = False
                 Else
                     ButtonNextFile.Enabled = False
                     ButtonPrevFile.Enabled = False
-                    ButtonNextInst.Enabled = False
-                    ButtonPrevInst.Enabled = False
                 End If
             Else
                 Me.ToolStripMenuItem1.Enabled = False
@@ -266,7 +263,7 @@ Partial Public Class Form1
         strContents = objReader.ReadToEnd()
         Return strContents
     End Function
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The worker is stopped before the settings are written.
         If SearchThread.IsAlive Then
             SearchThread.Abort()
