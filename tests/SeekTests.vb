@@ -1,0 +1,75 @@
+Public Class SeekTests
+
+    <Fact>
+    Public Sub SeekListsTheFilesThatHoldTheKeyword()
+        Dim folder As String = MakeFolder()
+        Using form = Start(), boxes As New Dialogs()
+            form.Button1.Focus()
+            form.Button1.PerformClick()
+            Assert.Equal({"You have not set a keyword to seek"}, boxes.Messages)
+
+            Seek(form, "needle", folder, False, "*.txt", "*.xml")
+            Assert.Equal({Path.Combine(folder, "a.txt")}, form.ListBoxFilesFound.Items.Cast(Of String)())
+            Assert.Equal("The file format *.xml is a compressed archive and it can't be opened", boxes.Messages(1))
+            Assert.Same(form.TabPage4, form.TabControl2.SelectedTab)
+
+            Seek(form, "needle", folder, True)
+            Assert.Equal({Path.Combine(folder, "a.txt"), Path.Combine(folder, "sub", "c.txt")}, form.ListBoxFilesFound.Items.Cast(Of String)())
+            Assert.Equal("Keyword sought: ""needle"" - files containing the keyword: 2", form.Label5.Text)
+
+            Seek(form, "absent", folder, True)
+            Assert.Empty(form.ListBoxFilesFound.Items)
+            Assert.False(form.ButtonNextFile.Enabled)
+            Assert.Equal("The file format *.xml is a compressed archive and it can't be opened", boxes.Messages.Last())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ResultsHighlightEachInstanceAndWrapRound()
+        Using form = Start()
+            Seek(form, "needle", MakeFolder(), True, "*.txt")
+            Dim content As RichTextBox = form.TextBoxFileContent
+            Assert.Equal("Keyword instances in the file: 2", form.Label1.Text)
+            Assert.Equal(0, content.SelectionStart)
+
+            form.ButtonNextInst.PerformClick()
+            Assert.Equal(15, content.SelectionStart)
+            form.ButtonNextInst.PerformClick()
+            Assert.Equal(0, content.SelectionStart)
+            form.ButtonPrevInst.PerformClick()
+            Assert.Equal(15, content.SelectionStart)
+            Assert.Equal(6, content.SelectionLength)
+            Assert.Equal(Color.White.ToArgb(), content.SelectionColor.ToArgb())
+            Assert.Equal(Color.Red.ToArgb(), content.SelectionBackColor.ToArgb())
+
+            form.ButtonNextFile.PerformClick()
+            Assert.Equal(1, form.ListBoxFilesFound.SelectedIndex)
+            Assert.Equal("a needle" & vbLf, content.Text)
+            Assert.Equal(2, content.SelectionStart)
+            Assert.False(form.ButtonNextInst.Enabled)
+            form.ButtonNextFile.PerformClick()
+            Assert.Equal(0, form.ListBoxFilesFound.SelectedIndex)
+            form.ButtonPrevFile.PerformClick()
+            Assert.Equal(1, form.ListBoxFilesFound.SelectedIndex)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FoundFileOpensWithTheCustomApplication()
+        Dim folder As String = MakeFolder()
+        Dim editor As String = Path.Combine(folder, "editor.sh")
+        File.WriteAllText(editor, "#!/bin/sh" & vbLf & "echo ""$1"" > """ & folder & "/opened""" & vbLf)
+        Process.Start("chmod", "+x """ & editor & """").WaitForExit()
+        Using form = Start()
+            Seek(form, "needle", folder, False, "*.txt")
+            Using boxes As New Dialogs("OK", editor)
+                form.ToolStripMenuItem4.PerformClick()
+            End Using
+            form.ToolStripMenuItem3.PerformClick()
+            Pump(Function() File.Exists(Path.Combine(folder, "opened")))
+            Thread.Sleep(100)
+            Assert.Equal(Path.Combine(folder, "a.txt") & vbLf, File.ReadAllText(Path.Combine(folder, "opened")))
+        End Using
+    End Sub
+
+End Class
