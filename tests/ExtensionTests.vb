@@ -11,7 +11,7 @@ Public Class ExtensionTests
             Assert.True(form.Button4.Enabled)
             Assert.Empty(boxes.Messages)
 
-            AddType(form, "txt")
+            AddType(form, ".txt")
             AddType(form, "*.t x")
             AddType(form, ".zip")
             Assert.Equal({"The extension you typed is already in the list.",
