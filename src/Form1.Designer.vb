@@ -236,18 +236,18 @@ Partial Public Class Form1
         Me.GroupBox5.Name = "GroupBox5"
         Me.GroupBox5.Size = New System.Drawing.Size(356, 250)
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New System.Drawing.Point(12, 24)
+        Me.Label4.Location = New System.Drawing.Point(12, 20)
         Me.Label4.Name = "Label4"
         Me.TextBoxCustomExtension.ForeColor = System.Drawing.SystemColors.GrayText
-        Me.TextBoxCustomExtension.Location = New System.Drawing.Point(150, 20)
+        Me.TextBoxCustomExtension.Location = New System.Drawing.Point(12, 38)
         Me.TextBoxCustomExtension.Name = "TextBoxCustomExtension"
-        Me.TextBoxCustomExtension.Size = New System.Drawing.Size(194, 20)
-        Me.Button3.Location = New System.Drawing.Point(150, 46)
+        Me.TextBoxCustomExtension.Size = New System.Drawing.Size(332, 20)
+        Me.Button3.Location = New System.Drawing.Point(150, 64)
         Me.Button3.Name = "Button3"
         Me.Button3.Size = New System.Drawing.Size(194, 24)
-        Me.Label8.Location = New System.Drawing.Point(12, 80)
+        Me.Label8.Location = New System.Drawing.Point(12, 96)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(332, 160)
+        Me.Label8.Size = New System.Drawing.Size(332, 146)
         '
         Me.Button1.Location = New System.Drawing.Point(6, 424)
         Me.Button1.Name = "Button1"
@@ -258,6 +258,7 @@ Partial Public Class Form1
         '
         'TabPage4: seeking results
         '
+        Me.TabPage4.Size = New System.Drawing.Size(674, 474)
         Me.TabPage4.Controls.Add(Me.GroupBox2)
         Me.TabPage4.Controls.Add(Me.GroupBox4)
         Me.TabPage4.Name = "TabPage4"

@@ -30,6 +30,8 @@ Public Class SeekTests
             Seek(form, "needle", MakeFolder(), True, "*.txt")
             Dim content As RichTextBox = form.TextBoxFileContent
             Assert.Equal("Keyword instances in the file: 2", form.Label1.Text)
+            Assert.True(form.TabPage4.ClientRectangle.Contains(form.GroupBox2.Bounds), form.GroupBox2.Bounds.ToString())
+            Assert.True(form.TabPage4.ClientRectangle.Contains(form.GroupBox4.Bounds), form.GroupBox4.Bounds.ToString())
             Assert.Equal(0, content.SelectionStart)
 
             form.ButtonNextInst.PerformClick()
@@ -51,6 +53,31 @@ Public Class SeekTests
             Assert.Equal(0, form.ListBoxFilesFound.SelectedIndex)
             form.ButtonPrevFile.PerformClick()
             Assert.Equal(1, form.ListBoxFilesFound.SelectedIndex)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SelectFolderPutsThePickedFolderInTheBox()
+        Using form = Start()
+            Dim description As String = Nothing
+            Using boxes As New Dialogs(Sub(dialog)
+                                           description = dialog.Controls.OfType(Of Label)().Single().Text
+                                           Dim tree As TreeView = dialog.Controls.OfType(Of TreeView)().Single()
+                                           tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Personal")
+                                           dialog.Controls.OfType(Of Button)().Single(Function(b) b.Text = "OK").PerformClick()
+                                       End Sub)
+                form.Button2.PerformClick()
+            End Using
+            Assert.Equal("Select the folder where to start the seek:", description)
+            Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.Personal), form.TextBox2.Text)
+
+            Dim missing As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+            form.TextBox2.Text = missing
+            Using boxes As New Dialogs()
+                form.Button12.PerformClick()
+                Assert.Equal({"The selected folder doesn't exist"}, boxes.Messages)
+            End Using
+            Assert.Equal(missing, form.TextBox2.Text)
         End Using
     End Sub
 
