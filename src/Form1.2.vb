@@ -357,6 +357,7 @@ Partial Public Class Form1
             ' it.
             pszFileName = SHGetFileInfo(ListBoxFilesFound.Items.Item(ListBoxFilesFound.SelectedIndex), 0, uFileInfo, System.Runtime.InteropServices.Marshal.SizeOf(uFileInfo), &H101)
             ToolStripMenuItem1.Image = System.Drawing.Icon.FromHandle(uFileInfo.hIcon).ToBitmap()
+            DestroyIcon(uFileInfo.hIcon)
 
         End If
         ' This keeps the normal path from falling through into errore.

@@ -139,10 +139,12 @@ Partial Public Class Form1
             End If
             If update = Windows.Forms.DialogResult.Yes Then
                 Dim downloadUri As System.Uri = Nothing
-                ' Only an absolute http or https address is handed to the shell. Any other reply
-                ' is reported through the connection error message instead of being launched.
+                ' Only an absolute http or https address on the update server's own host is handed
+                ' to the shell. Any other reply is reported through the connection error message
+                ' instead of being launched.
                 If Not System.Uri.TryCreate(Risp.Trim(), System.UriKind.Absolute, downloadUri) OrElse _
-                    (downloadUri.Scheme <> System.Uri.UriSchemeHttp AndAlso downloadUri.Scheme <> System.Uri.UriSchemeHttps) Then
+                    (downloadUri.Scheme <> System.Uri.UriSchemeHttp AndAlso downloadUri.Scheme <> System.Uri.UriSchemeHttps) OrElse _
+                    downloadUri.Host <> wrq.RequestUri.Host Then
                     ' Jumping to the handler reuses its message and re-enables ButtonUpdates.
                     GoTo ErrorHandler
                 End If
@@ -169,6 +171,8 @@ Partial Public Class Form1
 ' The button is re-enabled only inside the "en" and "it" branches. With any other Language value
 ' it stays disabled.
 ErrorHandler:
+        ' A reply that failed partway leaves the response open; closing it closes its stream.
+        If Response IsNot Nothing Then Response.Close()
         If Language = "en" Then
             MessageBox.Show(Me, "There was an error during the update search procedure, check that you are properly connected to Internet and then try again.", My.Application.Info.Title & " - connection error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ButtonUpdates.Text = "Check for updates online"

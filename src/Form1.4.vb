@@ -30,6 +30,7 @@ Partial Public Class Form1
                 ' the program's small icon, sized for a menu item.
                 hImg = SHGetFileInfo(CustomEditorPath, 0, shinfo, Marshal.SizeOf(shinfo), &H100 Or &H1)
                 ToolStripMenuItem3.Image = Icon.FromHandle(shinfo.hIcon).ToBitmap
+                DestroyIcon(shinfo.hIcon)
             Else
                 If Language = "it" Then
                     MessageBox.Show(Me, "Il percorso impostato non è valido, l'applicazione non può essere trovata", My.Application.Info.Title & " - errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -65,6 +66,7 @@ Partial Public Class Form1
     End Sub
 
     Private Declare Auto Function SHGetFileInfo Lib "shell32.dll" (ByVal pszPath As String, ByVal dwFileAttributes As Integer, ByRef psfi As SHFILEINFO, ByVal cbFileInfo As Integer, ByVal uFlags As Integer) As IntPtr
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
 
     ''' <summary>
     ''' Field order and the fixed string sizes (260 and 80 characters) must match the native

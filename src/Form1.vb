@@ -40,6 +40,9 @@ Partial Public Class Form1
     Private KeyWord As String
     Private AvailableDirs As New ListBox
     Private FileExtension As String
+    Private SearchFolder As String
+    Private SearchSubFolders As Boolean
+    Private SearchExtensions As ArrayList
     Private CustomEditorPath As String
     Private SearchThread As System.Threading.Thread
 
@@ -78,8 +81,8 @@ Partial Public Class Form1
         End If
         ' Remove(0, Length - 1) keeps only the last character, so this tests for a trailing
         ' backslash. The text cannot be empty here because of the check above. For example,
-        ' "C:\Docs\" becomes "C:\Docs".
-        If TextBox2.Text.Remove(0, TextBox2.Text.Length - 1) = "\" Then
+        ' "C:\Docs\" becomes "C:\Docs", while a drive root such as "C:\" keeps its backslash.
+        If TextBox2.Text.Remove(0, TextBox2.Text.Length - 1) = "\" And Not TextBox2.Text.EndsWith(":\") Then
             TextBox2.Text = TextBox2.Text.Remove(TextBox2.Text.Length - 1, 1)
         End If
         If Not System.IO.Directory.Exists(TextBox2.Text) Then
@@ -123,6 +126,11 @@ Partial Public Class Form1
         End If
         AvailableDirs.Items.Clear()
         KeyWord = TextBoxKeyword.Text
+        ' The worker reads the folder, the subfolder option and the checked types from these
+        ' fields, taken here on the UI thread, and not from the controls.
+        SearchFolder = TextBox2.Text
+        SearchSubFolders = CheckBox1.Checked
+        SearchExtensions = New ArrayList(CheckedListBox1.CheckedItems)
         Application.DoEvents()
         SearchThread.Start()
     End Sub
@@ -131,15 +139,16 @@ Partial Public Class Form1
     ''' SeekInSubFolders or SeekInFolders call, one extension at a time.
     ''' </summary>
     Private Sub DoSearch()
-        ' CheckBox1 is the subfolder option, saved as SearchOptions/SubFolder on exit.
-        If CheckBox1.Checked Then
-            Dim dirContaining As New System.IO.DirectoryInfo(TextBox2.Text)
+        ' SearchSubFolders holds CheckBox1, the subfolder option, saved as SearchOptions/SubFolder on
+        ' exit.
+        If SearchSubFolders Then
+            Dim dirContaining As New System.IO.DirectoryInfo(SearchFolder)
             Dim CompOfLB As New ListBox
             Dim CurrentSubDir As DirectoryInfo
             Dim SubDirs As DirectoryInfo
             ' AvailableDirs receives the chosen folder first, then every subfolder at any depth,
             ' and is sorted once the walk is complete.
-            AvailableDirs.Items.Add(TextBox2.Text)
+            AvailableDirs.Items.Add(SearchFolder)
             For Each SubDirs In dirContaining.GetDirectories
                 CompOfLB.Items.Add(SubDirs.FullName)
                 AvailableDirs.Items.Add(SubDirs.FullName)
@@ -149,24 +158,29 @@ Partial Public Class Form1
             Do Until CompOfLB.Items.Count = 0
                 Dim CurrDirStr As String = CompOfLB.Items(0).ToString
                 CurrentSubDir = New System.IO.DirectoryInfo(CurrDirStr)
-                For Each SubDirs In CurrentSubDir.GetDirectories
-                    CompOfLB.Items.Add(SubDirs.FullName)
-                    AvailableDirs.Items.Add(SubDirs.FullName)
-                Next
+                Try
+                    For Each SubDirs In CurrentSubDir.GetDirectories
+                        CompOfLB.Items.Add(SubDirs.FullName)
+                        AvailableDirs.Items.Add(SubDirs.FullName)
+                    Next
+                Catch ex As UnauthorizedAccessException
+                    ' A folder that can't be read is dropped, so its files aren't sought either.
+                    AvailableDirs.Items.Remove(CurrDirStr)
+                End Try
                 CompOfLB.Items.RemoveAt(0)
             Loop
             AvailableDirs.Sorted() = True
             Dim i As Integer
             ' The loop runs from 1 to Count and reads index i - 1, so every checked extension is
             ' visited exactly once.
-            For i = 1 To CheckedListBox1.CheckedItems.Count
-                FileExtension = CheckedListBox1.CheckedItems.Item(i - 1)
+            For i = 1 To SearchExtensions.Count
+                FileExtension = SearchExtensions.Item(i - 1)
                 SeekInSubFolders()
             Next
         Else
             Dim i As Integer
-            For i = 1 To CheckedListBox1.CheckedItems.Count
-                FileExtension = CheckedListBox1.CheckedItems.Item(i - 1)
+            For i = 1 To SearchExtensions.Count
+                FileExtension = SearchExtensions.Item(i - 1)
                 SeekInFolders()
             Next
         End If
@@ -261,6 +275,7 @@ Partial Public Class Form1
         Dim objReader As StreamReader
         objReader = New StreamReader(FullPath)
         strContents = objReader.ReadToEnd()
+        objReader.Close()
         Return strContents
     End Function
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

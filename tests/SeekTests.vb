@@ -13,9 +13,17 @@ Public Class SeekTests
             Assert.Equal("The file format *.xml is a compressed archive and it can't be opened", boxes.Messages(1))
             Assert.Same(form.TabPage4, form.TabControl2.SelectedTab)
 
+            ' The file shown is no longer held open.
+            File.Open(Path.Combine(folder, "a.txt"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
+
+            ' A folder in the tree that can't be read, even by root, is passed over.
+            Process.Start("ln", "-s /proc/1/map_files """ & Path.Combine(folder, "sub", "locked") & """").WaitForExit()
             Seek(form, "needle", folder, True)
             Assert.Equal({Path.Combine(folder, "a.txt"), Path.Combine(folder, "sub", "c.txt")}, form.ListBoxFilesFound.Items.Cast(Of String)())
             Assert.Equal("Keyword sought: ""needle"" - files containing the keyword: 2", form.Label5.Text)
+
+            Seek(form, "needle", "C:\", False)
+            Assert.Equal("C:\", form.TextBox2.Text)
 
             Seek(form, "absent", folder, True)
             Assert.Empty(form.ListBoxFilesFound.Items)
