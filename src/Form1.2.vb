@@ -416,7 +416,12 @@ errore:
             Dim ListBoxFiles As New ListBox()
             ' FileExtension is used as the GetFiles search pattern. Only this one folder is read,
             ' and its subfolders are not.
-            Dim files As FileInfo() = di.GetFiles(FileExtension)
+            Dim files As FileInfo() = {}
+            Try
+                files = di.GetFiles(FileExtension)
+            Catch ex As UnauthorizedAccessException
+                ' A folder that can't be read has no file to seek in.
+            End Try
             Dim file As FileInfo
             For Each file In files
                 ListBoxFiles.Items.Add(file.FullName) 'trova files e li mette nella listbox
@@ -438,7 +443,12 @@ errore:
             Dim I As Integer
             For Each strLine In ListBoxFiles.Items
                 filetxt = strLine
-                txtstream = New StreamReader(strLine)
+                Try
+                    txtstream = New StreamReader(strLine)
+                Catch ex As UnauthorizedAccessException
+                    ' A file that can't be read is passed over.
+                    Continue For
+                End Try
                 strFile = txtstream.ReadToEnd
                 ' Each file is read whole into memory and searched with a case-sensitive IndexOf,
                 ' so "Word" does not match "word".
@@ -486,7 +496,12 @@ errore:
             Dim I As Integer
             For Each strLine In ListBoxFiles.Items
                 filetxt = strLine
-                txtstream = New StreamReader(strLine)
+                Try
+                    txtstream = New StreamReader(strLine)
+                Catch ex As UnauthorizedAccessException
+                    ' A file that can't be read is passed over.
+                    Continue For
+                End Try
                 strFile = txtstream.ReadToEnd
                 I = strFile.IndexOf(Me.KeyWord)
                 If I <> -1 Then
@@ -503,7 +518,13 @@ errore:
     ''' </summary>
     Private Function CheckIfArchive(ByVal path As String) As Boolean
         Dim buf(2) As Char
-        Dim sr As StreamReader = File.OpenText(path)
+        Dim sr As StreamReader
+        Try
+            sr = File.OpenText(path)
+        Catch ex As UnauthorizedAccessException
+            ' A file that can't be read is not taken for an archive; the search passes over it.
+            Return False
+        End Try
         sr.ReadBlock(buf, 0, 3)
         sr.Close()
         If CStr(buf) = "PK" & ChrW(3) Then Return True

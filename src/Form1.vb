@@ -149,10 +149,14 @@ Partial Public Class Form1
             ' AvailableDirs receives the chosen folder first, then every subfolder at any depth,
             ' and is sorted once the walk is complete.
             AvailableDirs.Items.Add(SearchFolder)
-            For Each SubDirs In dirContaining.GetDirectories
-                CompOfLB.Items.Add(SubDirs.FullName)
-                AvailableDirs.Items.Add(SubDirs.FullName)
-            Next
+            Try
+                For Each SubDirs In dirContaining.GetDirectories
+                    CompOfLB.Items.Add(SubDirs.FullName)
+                    AvailableDirs.Items.Add(SubDirs.FullName)
+                Next
+            Catch ex As UnauthorizedAccessException
+                AvailableDirs.Items.Remove(SearchFolder)
+            End Try
             ' CompOfLB works as a breadth-first queue. The head's children are appended, then the
             ' head is removed, so the loop ends when no unvisited folder remains.
             Do Until CompOfLB.Items.Count = 0

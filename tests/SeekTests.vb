@@ -16,11 +16,19 @@ Public Class SeekTests
             ' The file shown is no longer held open.
             File.Open(Path.Combine(folder, "a.txt"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
 
-            ' A folder in the tree that can't be read, even by root, is passed over.
-            Process.Start("ln", "-s /proc/1/map_files """ & Path.Combine(folder, "sub", "locked") & """").WaitForExit()
+            ' A folder or a file that can't be read, even by root, is passed over.
+            Dim locked As String = Path.Combine(folder, "sub", "locked")
+            Dim lone As String = Directory.CreateDirectory(Path.Combine(folder, "lone")).FullName
+            Process.Start("ln", "-s /proc/1/map_files """ & locked & """").WaitForExit()
+            Process.Start("ln", "-s /proc/1/environ """ & Path.Combine(lone, "locked.txt") & """").WaitForExit()
             Seek(form, "needle", folder, True)
             Assert.Equal({Path.Combine(folder, "a.txt"), Path.Combine(folder, "sub", "c.txt")}, form.ListBoxFilesFound.Items.Cast(Of String)())
             Assert.Equal("Keyword sought: ""needle"" - files containing the keyword: 2", form.Label5.Text)
+            For Each place In {locked, lone}
+                Seek(form, "needle", place, False)
+                Seek(form, "needle", place, True)
+                Assert.Empty(form.ListBoxFilesFound.Items)
+            Next
 
             Seek(form, "needle", "C:\", False)
             Assert.Equal("C:\", form.TextBox2.Text)
