@@ -287,7 +287,7 @@ Partial Public Class Form1
         If SearchThread.IsAlive Then
             SearchThread.Abort()
         End If
-        Dim pa As String
+        Dim IniPath As String
         ' On Windows Vista and later (major version 6+), an install under Program Files writes
         ' settings to the common application data folder, because Program Files is normally
         ' read-only for standard users. Otherwise settings.ini sits next to the executable.
@@ -298,96 +298,69 @@ Partial Public Class Form1
                 If Not System.IO.Directory.Exists(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\InFile Seeker") Then
                     System.IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\InFile Seeker\")
                 End If
-                pa = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\InFile Seeker\settings.ini"
+                IniPath = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\InFile Seeker\settings.ini"
             Else
-                pa = My.Application.Info.DirectoryPath & "\settings.ini"
+                IniPath = My.Application.Info.DirectoryPath & "\settings.ini"
             End If
         Else
-            pa = My.Application.Info.DirectoryPath & "\settings.ini"
+            IniPath = My.Application.Info.DirectoryPath & "\settings.ini"
         End If
-        Dim s As String
-        s = "Settings"
         ' Boolean arguments are converted to the strings "True" or "False" when passed as
         ' lpString.
-        WritePrivateProfileString(s, "SaveXY", CheckBox7.Checked, pa)
-        s = "Settings"
-        WritePrivateProfileString(s, "SaveHW", CheckBox5.Checked, pa)
-        s = "Settings"
-        WritePrivateProfileString(s, "SaveColors", CheckBox2.Checked, pa)
-        s = "Settings"
-        WritePrivateProfileString(s, "Language", Language.ToString, pa)
-        s = "Settings"
-        WritePrivateProfileString(s, "UseAero", CheckBox6.Checked, pa)
-        s = "Settings"
-        WritePrivateProfileString(s, "CEditor", CustomEditorPath, pa)
+        WritePrivateProfileString("Settings", "SaveXY", CheckBox7.Checked, IniPath)
+        WritePrivateProfileString("Settings", "SaveHW", CheckBox5.Checked, IniPath)
+        WritePrivateProfileString("Settings", "SaveColors", CheckBox2.Checked, IniPath)
+        WritePrivateProfileString("Settings", "Language", Language, IniPath)
+        WritePrivateProfileString("Settings", "UseAero", CheckBox6.Checked, IniPath)
+        WritePrivateProfileString("Settings", "CEditor", CustomEditorPath, IniPath)
 
-        s = "Window"
         ' WindowState is stored as its enum number: 0 normal, 1 minimized, 2 maximized.
-        WritePrivateProfileString(s, "State", Me.WindowState, pa)
+        WritePrivateProfileString("Window", "State", Me.WindowState, IniPath)
         ' Maximized bounds are not saved. Fixed defaults are written instead (top 50, left 50, 670
         ' high, 710 wide), giving a normal-size rectangle to restore to.
         If Me.WindowState = FormWindowState.Maximized Then
-            s = "Window"
-            WritePrivateProfileString(s, "Top", 50, pa)
-            s = "Window"
-            WritePrivateProfileString(s, "Left", 50, pa)
-            s = "Window"
-            WritePrivateProfileString(s, "Height", 670, pa)
-            s = "Window"
-            WritePrivateProfileString(s, "Width", 710, pa)
+            WritePrivateProfileString("Window", "Top", 50, IniPath)
+            WritePrivateProfileString("Window", "Left", 50, IniPath)
+            WritePrivateProfileString("Window", "Height", 670, IniPath)
+            WritePrivateProfileString("Window", "Width", 710, IniPath)
         Else
-            s = "Window"
-            WritePrivateProfileString(s, "Top", Me.Top, pa)
-            s = "Window"
-            WritePrivateProfileString(s, "Left", Me.Left, pa)
-            s = "Window"
-            WritePrivateProfileString(s, "Height", Me.Height, pa)
-            s = "Window"
-            WritePrivateProfileString(s, "Width", Me.Width, pa)
+            WritePrivateProfileString("Window", "Top", Me.Top, IniPath)
+            WritePrivateProfileString("Window", "Left", Me.Left, IniPath)
+            WritePrivateProfileString("Window", "Height", Me.Height, IniPath)
+            WritePrivateProfileString("Window", "Width", Me.Width, IniPath)
         End If
         If CheckBox3.Checked Then
-            s = "SearchOptions"
-            WritePrivateProfileString(s, "Keyword", TextBoxKeyword.Text, pa)
+            WritePrivateProfileString("SearchOptions", "Keyword", TextBoxKeyword.Text, IniPath)
         Else
-            s = "SearchOptions"
-            WritePrivateProfileString(s, "Keyword", "", pa)
+            WritePrivateProfileString("SearchOptions", "Keyword", "", IniPath)
         End If
         If CheckBox4.Checked Then
-            s = "SearchOptions"
-            WritePrivateProfileString(s, "Folder", TextBox2.Text, pa)
+            WritePrivateProfileString("SearchOptions", "Folder", TextBox2.Text, IniPath)
         Else
-            s = "SearchOptions"
-            WritePrivateProfileString(s, "Folder", "", pa)
+            WritePrivateProfileString("SearchOptions", "Folder", "", IniPath)
         End If
-        s = "SearchOptions"
-        WritePrivateProfileString(s, "SubFolder", CheckBox1.Checked, pa)
+        WritePrivateProfileString("SearchOptions", "SubFolder", CheckBox1.Checked, IniPath)
         ' With colour saving off, FColor and BColor are not written and any earlier values stay in
         ' the file.
         If CheckBox2.Checked Then
-            s = "SearchOptions"
             ' ToArgb gives a signed 32-bit value; for example, opaque white is stored as -1.
-            WritePrivateProfileString(s, "FColor", PictureBox3.BackColor.ToArgb, pa)
-            s = "SearchOptions"
-            WritePrivateProfileString(s, "BColor", PictureBox4.BackColor.ToArgb, pa)
+            WritePrivateProfileString("SearchOptions", "FColor", PictureBox3.BackColor.ToArgb, IniPath)
+            WritePrivateProfileString("SearchOptions", "BColor", PictureBox4.BackColor.ToArgb, IniPath)
         End If
-        s = "Extensions"
         ' The count includes the first 11 entries as well as any added ones.
-        WritePrivateProfileString(s, "ExtensionsNumber", CheckedListBox1.Items.Count, pa)
+        WritePrivateProfileString("Extensions", "ExtensionsNumber", CheckedListBox1.Items.Count, IniPath)
         Dim n As Integer
         ' Indices 0 to 10 save only their check state, which assumes at least 11 items exist.
         ' Their names are not written.
         For n = 0 To 10
-            s = "Extensions"
             ' GetItemCheckState is written as a number: 0 unchecked, 1 checked, 2 indeterminate.
-            WritePrivateProfileString(s, "Checked" & n, CheckedListBox1.GetItemCheckState(n), pa)
+            WritePrivateProfileString("Extensions", "Checked" & n, CheckedListBox1.GetItemCheckState(n), IniPath)
         Next
         If CheckedListBox1.Items.Count > 11 Then
             ' Entries from index 11 onward save both the name and the check state.
             For n = 11 To CheckedListBox1.Items.Count - 1
-                s = "Extensions"
-                WritePrivateProfileString(s, "Extension" & n, CheckedListBox1.Items.Item(n).ToString, pa)
-                s = "Extensions"
-                WritePrivateProfileString(s, "Checked" & n, CheckedListBox1.GetItemCheckState(n), pa)
+                WritePrivateProfileString("Extensions", "Extension" & n, CheckedListBox1.Items.Item(n).ToString, IniPath)
+                WritePrivateProfileString("Extensions", "Checked" & n, CheckedListBox1.GetItemCheckState(n), IniPath)
             Next
         End If
         Application.DoEvents()
