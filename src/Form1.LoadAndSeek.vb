@@ -285,9 +285,9 @@ Partial Public Class Form1
             Process.Start("http://www.softhouse.example/")
         End If
     End Sub
-    Private Sub Button6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonUpdates.Click
+    Private Sub ButtonUpdates_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonUpdates.Click
         ' Each click starts a new thread.
-        SearchUpdatesThread = New Thread(AddressOf SearchUpdatesThread1)
+        SearchUpdatesThread = New Thread(AddressOf SearchUpdates)
         SearchUpdatesThread.Start()
     End Sub
     Private Sub ButtonDonation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonDonation.Click
@@ -428,33 +428,31 @@ errore:
             Next
             If ListBoxFiles.Items.Count > 0 Then
                 ' Only the first file found decides. If it starts like an archive, the whole
-                ' extension is added to IsArchive and no file of that extension is searched,
+                ' extension is added to ArchiveExtensions and no file of that extension is searched,
                 ' including files that would not match.
                 If CheckIfArchive(ListBoxFiles.Items(0).ToString) = True Then
                     ListBoxFiles.Items.Clear()
-                    IsArchive.Add(FileExtension)
+                    ArchiveExtensions.Add(FileExtension)
                     Exit Sub
                 End If
             End If
-            Dim strLine As String
-            Dim filetxt As String
+            Dim FilePath As String
             Dim txtstream As StreamReader
-            Dim strFile As String
+            Dim FileContents As String
             Dim I As Integer
-            For Each strLine In ListBoxFiles.Items
-                filetxt = strLine
+            For Each FilePath In ListBoxFiles.Items
                 Try
-                    txtstream = New StreamReader(strLine)
+                    txtstream = New StreamReader(FilePath)
                 Catch ex As UnauthorizedAccessException
                     ' A file that can't be read is passed over.
                     Continue For
                 End Try
-                strFile = txtstream.ReadToEnd
+                FileContents = txtstream.ReadToEnd
                 ' Each file is read whole into memory and searched with a case-sensitive IndexOf,
                 ' so "Word" does not match "word".
-                I = strFile.IndexOf(Me.KeyWord)
+                I = FileContents.IndexOf(Me.KeyWord)
                 If I <> -1 Then
-                    ListBoxFilesFound.Items.Add(filetxt)
+                    ListBoxFilesFound.Items.Add(FilePath)
                 End If
                 txtstream.Close()
             Next
@@ -485,27 +483,25 @@ errore:
             If ListBoxFiles.Items.Count > 0 Then
                 If CheckIfArchive(ListBoxFiles.Items(0).ToString) = True Then
                     ListBoxFiles.Items.Clear()
-                    IsArchive.Add(FileExtension)
+                    ArchiveExtensions.Add(FileExtension)
                     Exit Sub
                 End If
             End If
-            Dim strLine As String
-            Dim filetxt As String
+            Dim FilePath As String
             Dim txtstream As StreamReader
-            Dim strFile As String
+            Dim FileContents As String
             Dim I As Integer
-            For Each strLine In ListBoxFiles.Items
-                filetxt = strLine
+            For Each FilePath In ListBoxFiles.Items
                 Try
-                    txtstream = New StreamReader(strLine)
+                    txtstream = New StreamReader(FilePath)
                 Catch ex As UnauthorizedAccessException
                     ' A file that can't be read is passed over.
                     Continue For
                 End Try
-                strFile = txtstream.ReadToEnd
-                I = strFile.IndexOf(Me.KeyWord)
+                FileContents = txtstream.ReadToEnd
+                I = FileContents.IndexOf(Me.KeyWord)
                 If I <> -1 Then
-                    ListBoxFilesFound.Items.Add(filetxt)
+                    ListBoxFilesFound.Items.Add(FilePath)
                 End If
                 txtstream.Close()
             Next

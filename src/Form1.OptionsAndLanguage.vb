@@ -93,12 +93,12 @@ Partial Public Class Form1
         Button4.Enabled = False
     End Sub
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOpenFile.Click
+    Private Sub ButtonOpenFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOpenFile.Click
         ' The menu opens just below the button's left edge.
         ContextMenuStrip1.Show(ButtonOpenFile, New System.Drawing.Point(0, ButtonOpenFile.Height))
     End Sub
 
-    Private Sub SearchUpdatesThread1()
+    Private Sub SearchUpdates()
         Dim update As Object
         ' This switches off the cross-thread check for every control in the process so this method
         ' can set ButtonUpdates directly. The setting stays off after the method returns.
@@ -113,15 +113,15 @@ Partial Public Class Form1
         ' Errors raised before this line are not routed to ErrorHandler. Only the request, the
         ' reply handling and the dialogs below are covered.
         On Error GoTo ErrorHandler
-        Dim myData As String
+        Dim UpdateUrl As String
         Dim wrq As System.Net.HttpWebRequest
         Dim Stream As IO.Stream
         Dim Risp As String
         Dim sr As IO.StreamReader
         Dim Response As System.Net.WebResponse
-        myData = "http://www.contoso.example/updates/update.php?id=ifs&version=" & My.Application.Info.Version.Major & _
+        UpdateUrl = "http://www.contoso.example/updates/update.php?id=ifs&version=" & My.Application.Info.Version.Major & _
                 My.Application.Info.Version.Minor & My.Application.Info.Version.Build & My.Application.Info.Version.Revision
-        wrq = System.Net.WebRequest.Create(myData)
+        wrq = System.Net.WebRequest.Create(UpdateUrl)
         Response = wrq.GetResponse
         Stream = Response.GetResponseStream
         sr = New IO.StreamReader(Stream, System.Text.Encoding.UTF8)
@@ -448,7 +448,7 @@ ErrorHandler:
         End If
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOpenFolder.Click
+    Private Sub ButtonOpenFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOpenFolder.Click
         Dim cur_path As String = ListBoxFilesFound.SelectedItem.ToString
         ' Everything after the last backslash is dropped, so "C:\a\b.txt" becomes "C:\a\". With no
         ' backslash, LastIndexOf gives -1, the whole string is removed, and the existence check

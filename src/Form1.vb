@@ -35,7 +35,7 @@ Partial Public Class Form1
     Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
 
     Public Language As String
-    Public IsArchive As New ArrayList
+    Public ArchiveExtensions As New ArrayList
     Private KeyWordPositionInFile As New ListBox
     Private KeyWord As String
     Private AvailableDirs As New ListBox
@@ -49,7 +49,7 @@ Partial Public Class Form1
     Private Declare Auto Function GetPrivateProfileString Lib "kernel32" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As System.Text.StringBuilder, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Private Declare Auto Function WritePrivateProfileString Lib "kernel32" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        IsArchive.Clear()
+        ArchiveExtensions.Clear()
         ' The tab control stays disabled while a search runs; every early Exit Sub below must
         ' re-enable it, and SearchEnded re-enables it at the end.
         TabControl2.Enabled = False
@@ -143,35 +143,35 @@ Partial Public Class Form1
         ' exit.
         If SearchSubFolders Then
             Dim dirContaining As New System.IO.DirectoryInfo(SearchFolder)
-            Dim CompOfLB As New ListBox
+            Dim FolderQueue As New ListBox
             Dim CurrentSubDir As DirectoryInfo
-            Dim SubDirs As DirectoryInfo
+            Dim SubDir As DirectoryInfo
             ' AvailableDirs receives the chosen folder first, then every subfolder at any depth,
             ' and is sorted once the walk is complete.
             AvailableDirs.Items.Add(SearchFolder)
             Try
-                For Each SubDirs In dirContaining.GetDirectories
-                    CompOfLB.Items.Add(SubDirs.FullName)
-                    AvailableDirs.Items.Add(SubDirs.FullName)
+                For Each SubDir In dirContaining.GetDirectories
+                    FolderQueue.Items.Add(SubDir.FullName)
+                    AvailableDirs.Items.Add(SubDir.FullName)
                 Next
             Catch ex As UnauthorizedAccessException
                 AvailableDirs.Items.Remove(SearchFolder)
             End Try
-            ' CompOfLB works as a breadth-first queue. The head's children are appended, then the
+            ' FolderQueue works as a breadth-first queue. The head's children are appended, then the
             ' head is removed, so the loop ends when no unvisited folder remains.
-            Do Until CompOfLB.Items.Count = 0
-                Dim CurrDirStr As String = CompOfLB.Items(0).ToString
+            Do Until FolderQueue.Items.Count = 0
+                Dim CurrDirStr As String = FolderQueue.Items(0).ToString
                 CurrentSubDir = New System.IO.DirectoryInfo(CurrDirStr)
                 Try
-                    For Each SubDirs In CurrentSubDir.GetDirectories
-                        CompOfLB.Items.Add(SubDirs.FullName)
-                        AvailableDirs.Items.Add(SubDirs.FullName)
+                    For Each SubDir In CurrentSubDir.GetDirectories
+                        FolderQueue.Items.Add(SubDir.FullName)
+                        AvailableDirs.Items.Add(SubDir.FullName)
                     Next
                 Catch ex As UnauthorizedAccessException
                     ' A folder that can't be read is dropped, so its files aren't sought either.
                     AvailableDirs.Items.Remove(CurrDirStr)
                 End Try
-                CompOfLB.Items.RemoveAt(0)
+                FolderQueue.Items.RemoveAt(0)
             Loop
             AvailableDirs.Sorted() = True
             Dim i As Integer
@@ -208,8 +208,8 @@ Partial Public Class Form1
             If ListBoxFilesFound.Items.Count > 0 Then
                 ' Archive warnings are shown whether or not matches were found, one message box
                 ' per entry.
-                If IsArchive.Count > 0 Then
-                    For Each item As String In IsArchive
+                If ArchiveExtensions.Count > 0 Then
+                    For Each item As String In ArchiveExtensions
                         If Language = "it" Then
                             MsgBox("Il formato file " & item & " è un archivio compresso e non può essere aperto", MsgBoxStyle.Exclamation, Application.ProductName & " " & Application.ProductVersion)
                         End If
@@ -251,8 +251,8 @@ Partial Public Class Form1
                 ButtonPrevFile.Enabled = False
                 ButtonNextInst.Enabled = False
                 ButtonPrevInst.Enabled = False
-                If IsArchive.Count > 0 Then
-                    For Each item As String In IsArchive
+                If ArchiveExtensions.Count > 0 Then
+                    For Each item As String In ArchiveExtensions
                         If Language = "it" Then
                             MsgBox("Il formato file " & item & " è un archivio compresso e non può essere aperto", MsgBoxStyle.Exclamation, Application.ProductName & " " & Application.ProductVersion)
                         End If
