@@ -22,8 +22,8 @@ Public Class Aero
         Public Mask As UInteger
     End Structure
 
-    Const HTCAPTION As Long = 2
-    Const WM_NCLBUTTONDOWN As Short = 161
+    Friend Const HTCAPTION As Long = 2
+    Friend Const WM_NCLBUTTONDOWN As Short = 161
 
     Const WTNCA_NODRAWCAPTION As UInteger = &H1UI
     Const WTNCA_NODRAWICON As UInteger = &H2UI

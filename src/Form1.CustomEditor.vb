@@ -20,7 +20,6 @@ Partial Public Class Form1
         ' InputBox returns an empty string on Cancel, so an empty answer keeps the current path.
         If NewCustomEditorPath <> "" Then
             If System.IO.File.Exists(NewCustomEditorPath) = True Then
-                Dim hImg As IntPtr
                 Dim shinfo As New SHFILEINFO
 
                 ' The path is stored only after File.Exists succeeds, so a bad entry leaves the
@@ -28,7 +27,7 @@ Partial Public Class Form1
                 CustomEditorPath = NewCustomEditorPath
                 ' Flags are SHGFI_ICON (&H100) and SHGFI_SMALLICON (&H1), so shinfo.hIcon receives
                 ' the program's small icon, sized for a menu item.
-                hImg = SHGetFileInfo(CustomEditorPath, 0, shinfo, Marshal.SizeOf(shinfo), &H100 Or &H1)
+                SHGetFileInfo(CustomEditorPath, 0, shinfo, Marshal.SizeOf(shinfo), &H100 Or &H1)
                 ToolStripMenuItem3.Image = Icon.FromHandle(shinfo.hIcon).ToBitmap
                 DestroyIcon(shinfo.hIcon)
             Else

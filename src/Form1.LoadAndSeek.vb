@@ -42,7 +42,6 @@ Partial Public Class Form1
         Else
             IniPath = My.Application.Info.DirectoryPath + "\settings.ini"
         End If
-        Dim pszFileName As IntPtr
         Dim uFileInfo As SHFILEINFO
         Dim ReadString As System.Text.StringBuilder
         ReadString = New System.Text.StringBuilder(255)
@@ -186,13 +185,13 @@ Partial Public Class Form1
         uFileInfo.szTypeName = New String(vbNullChar, 80)
         ' uFileInfo is reused. The custom editor call below overwrites hIcon after the Notepad
         ' icon has already been taken.
-        pszFileName = SHGetFileInfo(Environment.SystemDirectory + "\notepad.exe", 0, uFileInfo, System.Runtime.InteropServices.Marshal.SizeOf(uFileInfo), &H101)
+        SHGetFileInfo(Environment.SystemDirectory + "\notepad.exe", 0, uFileInfo, System.Runtime.InteropServices.Marshal.SizeOf(uFileInfo), &H101)
         ToolStripMenuItem2.Image = System.Drawing.Icon.FromHandle(uFileInfo.hIcon).ToBitmap()
         If CustomEditorPath <> "" Then
             ' The custom editor icon is loaded only when the saved path still points to an
             ' existing file.
             If File.Exists(CustomEditorPath) = True Then
-                pszFileName = SHGetFileInfo(CustomEditorPath, 0, uFileInfo, System.Runtime.InteropServices.Marshal.SizeOf(uFileInfo), &H101)
+                SHGetFileInfo(CustomEditorPath, 0, uFileInfo, System.Runtime.InteropServices.Marshal.SizeOf(uFileInfo), &H101)
                 ToolStripMenuItem3.Image = System.Drawing.Icon.FromHandle(uFileInfo.hIcon).ToBitmap()
             End If
         End If
@@ -306,7 +305,7 @@ Partial Public Class Form1
             ' the final selection is made.
             TextBoxFileContent.Hide() 'NASCONDE TEXTBOX CONTENTENTE FILE APERTO
             TextBoxFileContent.Text = "" 'PULISCE TEXTBOX CONTENTENTE FILE APERTO
-            TextBoxFileContent.Text = GetFileContents(ListBoxFilesFound.Items.Item(ListBoxFilesFound.SelectedIndex), "").ToString() 'OTTIENE IL CONTENUTO DEL FILE
+            TextBoxFileContent.Text = GetFileContents(ListBoxFilesFound.Items.Item(ListBoxFilesFound.SelectedIndex), "") 'OTTIENE IL CONTENUTO DEL FILE
             TextBoxFileContent.Focus() 'METTE IL CURSORE NELLA TEXTBOX AL FINE DI FARE L'HIGHLIGHT
             Dim i As Integer
             Dim i2 As Integer
@@ -351,11 +350,10 @@ Partial Public Class Form1
             Application.DoEvents()
             TextBoxFileContent.Show()
             Dim uFileInfo As SHFILEINFO
-            Dim pszFileName As IntPtr
             uFileInfo = New SHFILEINFO()
             ' Only hIcon is read back from uFileInfo, so the flags passed must make the call fill
             ' it.
-            pszFileName = SHGetFileInfo(ListBoxFilesFound.Items.Item(ListBoxFilesFound.SelectedIndex), 0, uFileInfo, System.Runtime.InteropServices.Marshal.SizeOf(uFileInfo), &H101)
+            SHGetFileInfo(ListBoxFilesFound.Items.Item(ListBoxFilesFound.SelectedIndex), 0, uFileInfo, System.Runtime.InteropServices.Marshal.SizeOf(uFileInfo), &H101)
             ToolStripMenuItem1.Image = System.Drawing.Icon.FromHandle(uFileInfo.hIcon).ToBitmap()
             DestroyIcon(uFileInfo.hIcon)
 
@@ -397,7 +395,7 @@ errore:
             ' procedure take over the mouse and move the form, as the region name says.
             PictureBox1.Capture = False
             Dim msg As Message
-            msg = Message.Create(Me.Handle, &HA1, New IntPtr(2), IntPtr.Zero)
+            msg = Message.Create(Me.Handle, WM_NCLBUTTONDOWN, New IntPtr(HTCAPTION), IntPtr.Zero)
             Me.DefWndProc(msg)
         End If
     End Sub
@@ -409,8 +407,7 @@ errore:
         ' thread, the whole search is run again on the UI thread through Invoke, and the caller
         ' waits for it.
         If Me.InvokeRequired Then
-            Dim d As New MethodInvoker(AddressOf SeekInFolders)
-            Me.Invoke(d)
+            Me.Invoke(New MethodInvoker(AddressOf SeekInFolders))
         Else
             Dim di As New DirectoryInfo(Me.TextBox2.Text) 'crea nuovo direttorio di ricerca
             Dim ListBoxFiles As New ListBox()
@@ -465,14 +462,12 @@ errore:
     ''' </summary>
     Private Sub SeekInSubFolders()
         If Me.InvokeRequired Then
-            Dim d As New MethodInvoker(AddressOf SeekInSubFolders)
-            Me.Invoke(d)
+            Me.Invoke(New MethodInvoker(AddressOf SeekInSubFolders))
         Else
             Dim files As FileInfo() 'dichiara array di file info
             Dim file As FileInfo 'variabile di fileinfo
             Dim ListBoxFiles As New ListBox() 'dichiara listbox che conterrà tutti i percorsi a file
-            Dim intI As Integer
-            Dim intIK As Integer 'variabili per ciclo for
+            Dim intI As Integer 'variabile per ciclo for
             For intI = 0 To (AvailableDirs.Items.Count - 1) 'ciclo for che cicla tutte le cartelle disponibili e cerca i files in loro
                 Dim di As New DirectoryInfo(Me.AvailableDirs.Items(intI).ToString) 'crea nuovo direttorio di ricerca
                 files = di.GetFiles(FileExtension) 'trova l'estensione di file che compongono il terzo array

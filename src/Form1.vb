@@ -173,7 +173,7 @@ Partial Public Class Form1
                 End Try
                 FolderQueue.Items.RemoveAt(0)
             Loop
-            AvailableDirs.Sorted() = True
+            AvailableDirs.Sorted = True
             Dim i As Integer
             ' The loop runs from 1 to Count and reads index i - 1, so every checked extension is
             ' visited exactly once.
